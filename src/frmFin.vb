@@ -1,0 +1,16 @@
+Public Class frmFin
+    Private Sub btnFinalizar_Click(sender As System.Object, e As System.EventArgs) Handles btnFinalizar.Click
+
+    End Sub
+    Private Sub fin_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+        Me.ControlBox = False
+        Me.WebBrowser1.Visible = True
+        ' Yesterday's day number, while Mes stays the current month, so on 1 March this sends
+        ' Dia=28 (or 29) and Mes=3.
+        Dim dia As String = DateAdd(DateInterval.Day, -1, Date.Now).Day
+        Dim mes As String = Month(DateTime.Now)
+        MsgBox("http://www.cylabex.example/publico/a2/avidescarga.aspx?Dia=" & dia & "&Mes=" & mes & "")
+        Me.WebBrowser1.Navigate("http://www.cylabex.example/publico/a2/avidescarga.aspx?Dia=" & dia & "&Mes=" & mes & "")
+    End Sub
+
+End Class
