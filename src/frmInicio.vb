@@ -186,9 +186,16 @@ Public Class frmInicio
     End Sub
 
     Private Sub verificarFrameWork()
-
-   
-       
+        Dim ndp As String = "HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\NET Framework Setup\NDP\"
+        frameWork2 = My.Computer.Registry.GetValue(ndp & "v2.0.50727", "Install", 0) = 1
+        frameWork3 = My.Computer.Registry.GetValue(ndp & "v3.0", "Install", 0) = 1
+        frameWork35 = My.Computer.Registry.GetValue(ndp & "v3.5", "Install", 0) = 1
+        frameWork4 = My.Computer.Registry.GetValue(ndp & "v4\Full", "Install", 0) = 1
+        If frameWork2 Then ultimoFrameWork = "2.0"
+        If frameWork3 Then ultimoFrameWork = "3.0"
+        If frameWork35 Then ultimoFrameWork = "3.5"
+        If frameWork4 Then ultimoFrameWork = "4"
+        frameWorkOK = ultimoFrameWork <> ""
     End Sub
 
 
