@@ -125,10 +125,10 @@ Public Class frmInicio
                 .LocalDirectory = ruta
                 Dim url As String
                 If System.Environment.Is64BitOperatingSystem Then
-                    url = "https://descargas.example/Talvino%20Servidor%2064.exe"
+                    url = My.Settings.UrlDescargas & "Talvino%20Servidor%2064.exe"
                     .Files.Add(New Bn.Classes.FileDownloader.FileInfo(url))
                 Else
-                    url = "https://descargas.example/Talvino%20Servidor%2032.exe"
+                    url = My.Settings.UrlDescargas & "Talvino%20Servidor%2032.exe"
                     .Files.Add(New Bn.Classes.FileDownloader.FileInfo(url))
                 End If
 
