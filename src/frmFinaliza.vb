@@ -13,7 +13,7 @@ Public Class frmFinaliza
 
     Private Sub llenarWeb()
         Dim dia As String = DateAdd(DateInterval.Day, -1, Date.Now).Day
-        Dim mes As String = Month(DateTime.Now)
+        Dim mes As String = Month(DateAdd(DateInterval.Day, -1, Date.Now))
         WebBrowser1.ScrollBarsEnabled = False
 
 
