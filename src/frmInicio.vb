@@ -8,7 +8,7 @@ Public Class frmInicio
     Public WithEvents descarga As Bn.Classes.FileDownloader = New Bn.Classes.FileDownloader(False)
 
     Public ruta As String = Environment.CurrentDirectory
-    Public tamArchivo As Long = 0
+    Public tamArchivo As Long = 4 * 1000000000L
     Public descargo As Boolean = False
     Public envioFormularioAdmes As Boolean
 
