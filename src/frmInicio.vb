@@ -78,7 +78,7 @@ Public Class frmInicio
     End Sub
 
    
-    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmInicio_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         '' verificacion FrameWorks
         verificarFrameWork()
@@ -158,7 +158,7 @@ Public Class frmInicio
         End If
     End Sub
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles btnInformar.Click
+    Private Sub btnInformar_Click(sender As System.Object, e As System.EventArgs) Handles btnInformar.Click
         Dim frm As New frmFinaliza
         frm.ShowDialog()
         ' envio is read only after ShowDialog returns, once the report form has closed.
