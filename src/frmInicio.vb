@@ -84,16 +84,16 @@ Public Class frmInicio
         verificarFrameWork()
         If System.Environment.Is64BitOperatingSystem Then
             If File.Exists(ruta & "\Talvino Servidor 64.exe") Then
-                Dim Fijc As New System.IO.FileInfo(ruta & "\Talvino Servidor 64.exe")
-                tamañoInicial = Fijc.Length
+                Dim archivo As New System.IO.FileInfo(ruta & "\Talvino Servidor 64.exe")
+                tamañoInicial = archivo.Length
                 ' 4 * 1000000000L is 4,000,000,000 bytes, the "4 Gigabytes" in the message below.
                 ' The L keeps the product Long, since it exceeds the Integer range.
                 tamArchivo = 4 * 1000000000L
             End If
         Else
             If File.Exists(ruta & "\Talvino Servidor 32.exe") Then
-                Dim Fijc As New System.IO.FileInfo(ruta & "\Talvino Servidor 32.exe")
-                tamañoInicial = Fijc.Length
+                Dim archivo As New System.IO.FileInfo(ruta & "\Talvino Servidor 32.exe")
+                tamañoInicial = archivo.Length
                 tamArchivo = 4 * 1000000000L
             End If
         End If
