@@ -46,8 +46,8 @@ Public Class frmInicio
             Bn.Classes.FileDownloader.FormatSizeBinary(descarga.TotalProgress + tamañoInicial, 2), _
             Bn.Classes.FileDownloader.FormatSizeBinary(descarga.CurrentFileSize, 2), _
             descarga.CurrentFilePercentage) & _
-            String.Format(" : {0}/s", CType( _
-            Bn.Classes.FileDownloader.FormatSizeBinary(descarga.DownloadSpeed, 2), String))
+            String.Format(" : {0}/s", _
+            Bn.Classes.FileDownloader.FormatSizeBinary(descarga.DownloadSpeed, 2))
 
         ' This runs after the progress text is set, so the paused text replaces it.
         If descarga.IsPaused Then
